@@ -62,7 +62,7 @@ Public Class Console
         If tstxtSend.Text.Length > 0 AndAlso RS232.IsOpen Then
             ' WriteLine appends NewLine, so each sent string ends in CR LF.
             RS232.NewLine = vbCrLf
-            txtConsole.AppendText("Cadena enviada: " & tstxtSend.Text.Trim)
+            txtConsole.AppendText("Cadena enviada: " & tstxtSend.Text.Trim & vbCrLf)
             RS232.WriteLine(tstxtSend.Text.Trim)
         Else
             txtConsole.AppendText("Nada ha sido enviado" & vbCrLf)

@@ -66,7 +66,7 @@ Public Class ConsoleTests
             form.ToolStripButton3.PerformClick()
             Assert.Equal("hola" & vbCr, device.ReadTo(vbLf))
         End Using
-        Assert.Contains("Cadena enviada: hola", form.txtConsole.Text)
+        Assert.Contains("Cadena enviada: hola" & vbCrLf, form.txtConsole.Text)
     End Sub
 
     <Fact>
