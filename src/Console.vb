@@ -50,9 +50,9 @@ Public Class Console
         ' ReadExisting returns only what is buffered now, so one device line can arrive split
         ' across several events.
         str = RS232.ReadExisting()
-        ' This handler runs off the UI thread; Invoke runs WriteData on the thread that owns
-        ' txtConsole.
-        Me.Invoke(New WriteDataDelegate(AddressOf WriteData), New Object() {str})
+        ' This handler runs off the UI thread; BeginInvoke queues WriteData to the thread that owns
+        ' txtConsole without waiting, as Close on that thread waits for this handler to end.
+        Me.BeginInvoke(New WriteDataDelegate(AddressOf WriteData), New Object() {str})
     End Sub
     Private Sub WriteData(ByVal str As String)
         txtConsole.AppendText((str))

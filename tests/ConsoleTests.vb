@@ -90,9 +90,13 @@ Public Class ConsoleTests
             Threading.Thread.Sleep(50)
             waited += 50
         End While
-        ' Mono never raises DataReceived itself; here the test plays that part.
+        ' Mono never raises DataReceived itself; here a thread of the test plays the port's event
+        ' thread, and the UI thread waits for it as Detener's and Cerrar's Close do on .NET.
         Dim args As Object = Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Object() {SerialData.Chars}, Nothing)
-        GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(SerialDataReceivedEventArgs)}, Nothing).Invoke(Port(), New Object() {args})
+        Dim eventThread As New Threading.Thread(Sub() GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(SerialDataReceivedEventArgs)}, Nothing).Invoke(Port(), New Object() {args}))
+        eventThread.Start()
+        Assert.True(eventThread.Join(5000), "DataReceived waits on the UI thread")
+        Application.DoEvents()
         Assert.EndsWith("respuesta", form.txtConsole.Text)
     End Sub
 
