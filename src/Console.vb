@@ -55,7 +55,7 @@ Public Class Console
         Me.BeginInvoke(New WriteDataDelegate(AddressOf WriteData), New Object() {str})
     End Sub
     Private Sub WriteData(ByVal str As String)
-        txtConsole.AppendText((str))
+        txtConsole.AppendText(str)
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
